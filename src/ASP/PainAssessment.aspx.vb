@@ -5,6 +5,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Public Class caredesk_painassessment_aspx
         Inherits Global.CareDesk_PainAssessment
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -1255,7 +1256,7 @@ Namespace ASP
             ' Save sits inside its own panel, so its click posts back asynchronously.
             ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control53))
             ctrl.ID = "updatepanel9"
-            CType(ctrl, IAttributeAccessor).SetAttribute("style", "float: right")
+            If TypeOf CObj(ctrl) Is IAttributeAccessor Then CType(ctrl, IAttributeAccessor).SetAttribute("style", "float: right")
             Return ctrl
         End Function
 
