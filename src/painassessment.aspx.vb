@@ -459,7 +459,8 @@ Partial Public Class CareDesk_PainAssessment
         Try
             If IsNothing(Request("IpNo")) = True And Request("IpNo") = "" And Request("EntryFrom") <> "NS" Then
                 dtAssessmentPrev = _objCaredeskBLL.LoadPrevNextAsssessments(ENT_date, NaSlno, PrevData, Request("pt_no"), Request("DoCode"), "ERASSESSMENT")
-                dtPainAssessments = _objCaredeskBLL.GetPainAssessments(NaSlno)
+                ' With "Previous" the sites are those of the assessment found, not of NaSlno.
+                dtPainAssessments = _objCaredeskBLL.GetPainAssessments(If(PrevData = "Previous" AndAlso dtAssessmentPrev.Rows.Count > 0, CInt(dtAssessmentPrev.Rows(0)("NA_SLNO")), NaSlno))
                 If (dtAssessmentPrev IsNot Nothing AndAlso dtAssessmentPrev.Rows.Count > 0) Then
                     ' For "PrevHistory" the header values are not loaded, so only the pain-site
                     ' grid is filled from the earlier assessment.
@@ -1107,7 +1108,6 @@ Partial Public Class CareDesk_PainAssessment
                         ' for both the URL and the script string.
                         _genFun.RunScript(Me, "window.open('PainAssessment.aspx?NASLNO=" + CStr(_objCareDeskdto.NASlno) + "&VisitDate=" + EncodeQueryValueForScript(_objCareDeskdto.VisitDate.ToString("dd/MM/yyyy")) + "&Pt_No=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.PatientNo)) + "&VisitNo=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.VisltSlNo)) + "&DoCode=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.DocCode)) + "','_self')", True)
                         _genFun.RunScript(Me, "ShowError('Info','Data Saved');", False)
-                        _genFun.RunScript(Me, "document.location.reload();", False)
                     End If
                 Else
                     _genFun.RunScript(Me, "ShowError('Error','Unable to save pain assessments');", False)
@@ -1118,6 +1118,7 @@ Partial Public Class CareDesk_PainAssessment
 
     Public Sub btnNewClick(sender As Object, e As EventArgs)
         clearData()
+        hdnVsSlno.Value = Request("VisitNo")
         rbtnlPresenceofPain.SelectedValue = "2"
         hdnNewMode.Value = 0
         fillGridPainAssess()
