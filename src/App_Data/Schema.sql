@@ -1,4 +1,4 @@
--- Pain assessment database (SQLite). Dates are stored as 'yyyy-MM-dd HH:mm:ss' text.
+-- Pain assessment database (SQLite). Dates are stored as ISO 8601 text ('yyyy-MM-dd HH:mm:ss', seconds may carry a fraction).
 
 -- Owned by other modules of the hospital system; this page only reads them.
 CREATE TABLE PATIENT (
