@@ -1091,7 +1091,7 @@ Partial Public Class CareDesk_PainAssessment
                     result = _objNursestnBLL.SaveIpAssessments(_objAssessmentDto, "PAINASSESSMENT", strEdit)
                     If (result = True) Then
                         _genFun.RunScript(Me, "ShowError('Info','Data Saved');", False)
-                        _genFun.RunScript(Me, "document.location.reload();", False)
+                        _genFun.RunScript(Me, "document.location.href = document.location.href;", False)
                         SetMode()
                     End If
 

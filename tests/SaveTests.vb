@@ -12,6 +12,13 @@ Public Class SaveTests
         Return nurse.FieldValue("hdnNaSlno")
     End Function
 
+    ''' <summary>Follows the inpatient save's load of the page's own URL, as the browser does.</summary>
+    Private Shared Sub Reloaded(nurse As Browser)
+        ' A reload would post the last form again, which after New is New's, and show it cleared.
+        Assert.Contains("document.location.href = document.location.href;", nurse.Html)
+        nurse.Send(nurse.Url, Nothing)
+    End Sub
+
     <Fact>
     Public Sub ErSaveStoresANewAssessmentAndSavingAgainUpdatesIt()
         Dim nurse = Browser.SignIn()
@@ -53,7 +60,7 @@ Public Class SaveTests
         nurse.AddSite("Chest", "6", "Constant", "5", "2 days", "Arm")
         Assert.Contains("ShowError('Info','Data Saved')", nurse.PostBack("btnSave", New Dictionary(Of String, String) From {{"chkpain6", "on"}}))
 
-        nurse.Open(page)
+        Reloaded(nurse)
         Dim ipnSlno = nurse.FieldValue("hdnNaSlno")
         Assert.Equal("1", nurse.FieldValue("hdnPageMode"))
         Assert.Equal("1", nurse.FieldValue("hdnIpnCnt"))
@@ -63,7 +70,7 @@ Public Class SaveTests
         nurse.PostBack("", clickImage:=nurse.Names("DietListingimgDelete")(0))
         nurse.AddSite("Back", "4", "Night", "4", "1 day")
         nurse.PostBack("btnSave", New Dictionary(Of String, String) From {{"chkpain6", Nothing}, {"chkpain2", "on"}})
-        nurse.Open(page)
+        Reloaded(nurse)
         Assert.Equal(ipnSlno, nurse.FieldValue("hdnNaSlno"))
         Assert.True(nurse.IsChecked("chkpain2"))
         Assert.Equal({"Back"}, nurse.SiteLocations())
