@@ -199,8 +199,8 @@ Partial Public Class CareDesk_PainAssessment
         Try
             ' The ER path runs only when IpNo is absent from the query string and EntryFrom is not
             ' NS. An IpNo present but empty, or EntryFrom=NS, takes the inpatient path. The same
-            ' test is repeated in LoadValuestoControls, LoadPrevNextAssessments and
-            ' FillCareDeskDTO, so all four must change together.
+            ' test is repeated in LoadValuestoControls, LoadPrevNextAssessments, FillCareDeskDTO
+            ' and btnSave_Click, so all five must change together.
             If IsNothing(Request("IpNo")) = True And Request("IpNo") = "" And Request("EntryFrom") <> "NS" Then
                 If PatientNo.Length > 0 Then
                     dtPatient = _objCaredeskBLL.GetPatientDetails(PatientNo, dtVisit)
@@ -1080,9 +1080,9 @@ Partial Public Class CareDesk_PainAssessment
         ElseIf rbtnlPresenceofPain.SelectedValue = "0" Then
             FillCareDeskDTO()
 
-            ' Saving uses the inpatient DTO only when IpNo is non-empty and EntryFrom is NS. Every
-            ' other request saves through the ER DTO filled by FillCareDeskDTO.
-            If IsNothing(Request("IpNo")) = False And Request("IpNo") <> "" And Request("EntryFrom") = "NS" Then
+            ' Saves through the DTO that FillCareDeskDTO filled: the inpatient one unless the
+            ' request takes the ER path there.
+            If Not (IsNothing(Request("IpNo")) = True And Request("IpNo") = "" And Request("EntryFrom") <> "NS") Then
                 Dim infVisitNo As String = Request("IpNo")
                 If Request("Pt_No").Length > 0 Then
                     Dim result As Boolean = False

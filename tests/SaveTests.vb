@@ -77,6 +77,20 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub InpatientSaveWithoutEntryFromStoresTheEntryItLoaded()
+        ' The page loads an admission by IpNo alone, so Save must store the entry there too.
+        Dim nurse = Browser.SignIn()
+        nurse.Open(Browser.Page + "?IpNo=" + Guid.NewGuid().ToString("N") + "&Pt_No=P2002&DoCode=D03")
+        nurse.PostBack("", SaveYes)
+        nurse.AddSite("Hip", "3", "Daily", "4", "1 week")
+        Assert.Contains("ShowError('Info','Data Saved')", nurse.PostBack("btnSave", New Dictionary(Of String, String) From {{"chkpain3", "on"}}))
+        Reloaded(nurse)
+        Assert.Equal("1", nurse.FieldValue("hdnPageMode"))
+        Assert.True(nurse.IsChecked("chkpain3"))
+        Assert.Equal({"Hip"}, nurse.SiteLocations())
+    End Sub
+
+    <Fact>
     Public Sub NewClearsTheFormAndTheNextSaveAddsASecondAssessment()
         Dim nurse = Browser.SignIn()
         Dim visit = Guid.NewGuid().ToString("N")
