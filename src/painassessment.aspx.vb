@@ -1016,7 +1016,8 @@ Partial Public Class CareDesk_PainAssessment
                 _objAssessmentDto.IpNo = Request("IpNo") 'VisitNo
                 _objAssessmentDto.ipnSlno = CInt(hdnNaSlno.Value)
 
-                _objAssessmentDto.IpnCnt = CInt(hdnIpnCnt.Value)
+                ' LoadPatientDetails leaves the count empty for an entry without one; that reads as 0.
+                _objAssessmentDto.IpnCnt = CInt(Val(hdnIpnCnt.Value))
 
                 If rbtnlPresenceofPain.SelectedValue = "0" Then
                     _objAssessmentDto.Pain = "Y"
