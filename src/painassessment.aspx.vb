@@ -458,7 +458,7 @@ Partial Public Class CareDesk_PainAssessment
 
         Try
             If IsNothing(Request("IpNo")) = True And Request("IpNo") = "" And Request("EntryFrom") <> "NS" Then
-                dtAssessmentPrev = _objCaredeskBLL.LoadPrevNextAsssessments(ENT_date, NaSlno, PrevData, Request("pt_no"), Request("DoCode"), "ERASSESSMENT")
+                dtAssessmentPrev = _objCaredeskBLL.LoadPrevNextAssessments(ENT_date, NaSlno, PrevData, Request("pt_no"), Request("DoCode"), "ERASSESSMENT")
                 ' With "Previous" the sites are those of the assessment found, not of NaSlno.
                 dtPainAssessments = _objCaredeskBLL.GetPainAssessments(If(PrevData = "Previous" AndAlso dtAssessmentPrev.Rows.Count > 0, CInt(dtAssessmentPrev.Rows(0)("NA_SLNO")), NaSlno))
                 If (dtAssessmentPrev IsNot Nothing AndAlso dtAssessmentPrev.Rows.Count > 0) Then
@@ -950,9 +950,9 @@ Partial Public Class CareDesk_PainAssessment
                     _objCareDeskdto.VisitStatus = Request("VisitStatus")
 
                     If Len(Request("IpNo")) > 0 Then
-                        _objCareDeskdto.VisltSlNo = Request("IpNo")
+                        _objCareDeskdto.VisitSlNo = Request("IpNo")
                     Else
-                        _objCareDeskdto.VisltSlNo = hdnVsSlno.Value
+                        _objCareDeskdto.VisitSlNo = hdnVsSlno.Value
                     End If
                     _objCareDeskdto.NACode = CInt(hdnNaCode.Value)
                     _objCareDeskdto.NASlno = CInt(hdnNaSlno.Value)
@@ -1107,7 +1107,7 @@ Partial Public Class CareDesk_PainAssessment
                     If (result = True) Then
                         ' NASlno is an integer and goes in unencoded. The other values are encoded
                         ' for both the URL and the script string.
-                        _genFun.RunScript(Me, "window.open('PainAssessment.aspx?NASLNO=" + CStr(_objCareDeskdto.NASlno) + "&VisitDate=" + EncodeQueryValueForScript(_objCareDeskdto.VisitDate.ToString("dd/MM/yyyy")) + "&Pt_No=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.PatientNo)) + "&VisitNo=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.VisltSlNo)) + "&DoCode=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.DocCode)) + "','_self')", True)
+                        _genFun.RunScript(Me, "window.open('PainAssessment.aspx?NASLNO=" + CStr(_objCareDeskdto.NASlno) + "&VisitDate=" + EncodeQueryValueForScript(_objCareDeskdto.VisitDate.ToString("dd/MM/yyyy")) + "&Pt_No=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.PatientNo)) + "&VisitNo=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.VisitSlNo)) + "&DoCode=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.DocCode)) + "','_self')", True)
                         _genFun.RunScript(Me, "ShowError('Info','Data Saved');", False)
                     End If
                 Else

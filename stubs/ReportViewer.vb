@@ -22,7 +22,7 @@ Public Class ReportViewer
         Dim names As String() = {"PAIN", "PAIN_SCORE", "NP_location", "NP_INTENSITY", "NP_FREQ", "NP_CHARDESC", "NP_DURATION", "NP_RADIATION"}
         If String.IsNullOrEmpty(ipNo) Then
             Dim careDesk As New CareDeskBLL
-            header = careDesk.LoadPrevNextAsssessments(Date.MinValue, 0, "Previous", ptNo, context.Request("DoCode"), "ERASSESSMENT")
+            header = careDesk.LoadPrevNextAssessments(Date.MinValue, 0, "Previous", ptNo, context.Request("DoCode"), "ERASSESSMENT")
             If header.Rows.Count > 0 Then sites = careDesk.GetPainAssessments(CInt(header.Rows(0)("NA_SLNO")))
         Else
             Dim nurseStation As New NurseStationBLL

@@ -22,7 +22,7 @@ Namespace Cylaza.Sysatro.CAS.Core
         ''' Header of assessment naSlno, or with prevData "Previous" the patient's latest
         ''' assessment entered before entDate (any, when entDate is Date.MinValue).
         ''' </summary>
-        Public Function LoadPrevNextAsssessments(entDate As Date, naSlno As Integer, prevData As String, ptNo As String, doCode As String, kind As String) As DataTable
+        Public Function LoadPrevNextAssessments(entDate As Date, naSlno As Integer, prevData As String, ptNo As String, doCode As String, kind As String) As DataTable
             Const columns As String = "SELECT NA_CODE, NA_SLNO, PAIN, PAIN_SCORE FROM NURSE_ASSESSMENT "
             If prevData = "Previous" Then
                 Return GetTable(columns + "WHERE PTC_PTNO = @PtNo AND NA_TYPE = @Kind AND (@EntDate IS NULL OR ENT_DATE < @EntDate) ORDER BY ENT_DATE DESC, NA_SLNO DESC LIMIT 1",
@@ -60,10 +60,10 @@ Namespace Cylaza.Sysatro.CAS.Core
             Try
                 Using con = Connect(), tran = con.BeginTransaction()
                     If dto.PageMode = 0 Then
-                        Dim naCode As Integer = CInt(Execute(con, "SELECT IFNULL(MAX(NA_CODE), 0) + 1 FROM NURSE_ASSESSMENT WHERE PTC_PTNO = @PtNo AND VS_SLNO = @VisitNo", "@PtNo", dto.PatientNo, "@VisitNo", dto.VisltSlNo))
+                        Dim naCode As Integer = CInt(Execute(con, "SELECT IFNULL(MAX(NA_CODE), 0) + 1 FROM NURSE_ASSESSMENT WHERE PTC_PTNO = @PtNo AND VS_SLNO = @VisitNo", "@PtNo", dto.PatientNo, "@VisitNo", dto.VisitSlNo))
                         Execute(con, "INSERT INTO NURSE_ASSESSMENT (NA_CODE, NA_TYPE, PTC_PTNO, VS_SLNO, VISIT_DATE, VISIT_STATUS, HO_CODE, DOC_CODE, US_CODE, ENT_DATE, PAIN, PAIN_SCORE) " +
                                      "VALUES (@NaCode, @Kind, @PtNo, @VisitNo, @VisitDate, @VisitStatus, @HoCode, @DoCode, @UserCode, @EntDate, @Pain, @Score)",
-                                "@NaCode", naCode, "@Kind", ErAssessment, "@PtNo", dto.PatientNo, "@VisitNo", dto.VisltSlNo, "@VisitDate", dto.VisitDate,
+                                "@NaCode", naCode, "@Kind", ErAssessment, "@PtNo", dto.PatientNo, "@VisitNo", dto.VisitSlNo, "@VisitDate", dto.VisitDate,
                                 "@VisitStatus", dto.VisitStatus, "@HoCode", dto.MultiHospitalCode, "@DoCode", dto.DocCode, "@UserCode", dto.UserCode,
                                 "@EntDate", dto.ENT_DATE, "@Pain", dto.Pain, "@Score", dto.PAIN_SCORE)
                         dto.NASlno = CInt(Execute(con, "SELECT last_insert_rowid()"))

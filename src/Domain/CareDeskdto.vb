@@ -11,7 +11,7 @@ Namespace Cylaza.Sysatro.CAS.Domain
         ''' <summary>0 adds a new assessment, 1 updates assessment NASlno.</summary>
         Public Property PageMode As Integer
         Public Property VisitStatus As String
-        Public Property VisltSlNo As String
+        Public Property VisitSlNo As String
         Public Property NACode As Integer
         Public Property NASlno As Integer
         Public Property ENT_DATE As Date
