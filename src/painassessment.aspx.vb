@@ -1107,7 +1107,7 @@ Partial Public Class CareDesk_PainAssessment
                     If (result = True) Then
                         ' NASlno is an integer and goes in unencoded. The other values are encoded
                         ' for both the URL and the script string.
-                        _genFun.RunScript(Me, "window.open('PainAssessment.aspx?NASLNO=" + CStr(_objCareDeskdto.NASlno) + "&VisitDate=" + EncodeQueryValueForScript(_objCareDeskdto.VisitDate.ToString("dd/MM/yyyy")) + "&Pt_No=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.PatientNo)) + "&VisitNo=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.VisitSlNo)) + "&DoCode=" + EncodeQueryValueForScript(CStr(_objCareDeskdto.DocCode)) + "','_self')", True)
+                        _genFun.RunScript(Me, "window.open('PainAssessment.aspx?NASLNO=" + CStr(_objCareDeskdto.NASlno) + "&VisitDate=" + EncodeQueryValueForScript(_objCareDeskdto.VisitDate.ToString("dd/MM/yyyy")) + "&Pt_No=" + EncodeQueryValueForScript(_objCareDeskdto.PatientNo) + "&VisitNo=" + EncodeQueryValueForScript(_objCareDeskdto.VisitSlNo) + "&DoCode=" + EncodeQueryValueForScript(_objCareDeskdto.DocCode) + "','_self')", True)
                         _genFun.RunScript(Me, "ShowError('Info','Data Saved');", False)
                     End If
                 Else
