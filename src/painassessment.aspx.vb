@@ -17,7 +17,6 @@ Partial Public Class CareDesk_PainAssessment
     Dim _genFun As New GenFunction
     Dim _objCaredeskBLL As New CareDeskBLL
     Dim _objCareDeskdto As New CareDeskdto
-    Dim gvPainSlno As Integer = 1
     ''' <summary>
     ''' "PrevHistory" makes LoadPrevNextAssessments fill only the pain-site grid.
     ''' </summary>
@@ -172,14 +171,10 @@ Partial Public Class CareDesk_PainAssessment
 
     Public Sub LoadPatientDetails()
         Dim DoCode As String
-        Dim _objInpatientBLL As New InPatientBLL
-        Dim dt As New DataTable
         Dim dtPatient As New DataTable
 
         Dim PatientNo As String
         Dim PatientName As String
-        Dim AdmNo As String
-        Dim strGender As String
         Dim dtoDoc As New DoctorSettingsDto
         Dim _objSettingBLL As New SettingsBLL
         Dim dtAssessment As New DataTable
@@ -485,7 +480,6 @@ Partial Public Class CareDesk_PainAssessment
                             Dim dr As DataRow
                             Dim intensitySlno As Object
                             dtPainAssessments.Columns.Add(New DataColumn("NP_INTENSITYDESC"))
-                            Dim mycount As Integer = 0
                             For Each dr In dtPainAssessments.Rows
                                 intensitySlno = dr("NP_INTENSITY")
                                 ' Intensities outside 0–10 get no description. These labels must
@@ -563,7 +557,6 @@ Partial Public Class CareDesk_PainAssessment
 
                             Dim intensitySlno As Object
                             dtPainAssessments.Columns.Add(New DataColumn("NP_INTENSITYDESC"))
-                            Dim mycount As Integer = 0
                             For Each dr In dtPainAssessments.Rows
                                 intensitySlno = dr("NP_INTENSITY")
                                 If intensitySlno = 0 Then
@@ -644,7 +637,6 @@ Partial Public Class CareDesk_PainAssessment
         Dim dtResult As New DataTable
         Dim intSlno As Integer = 0
         Dim dr As DataRow
-        Dim RowSlno As Integer = 0
         Dim GenFun As New GenFunction
 
         dtResult.Columns.Add("slno")
@@ -720,7 +712,6 @@ Partial Public Class CareDesk_PainAssessment
                         dr.Item("ItemCancel") = CType(.Items(Count).FindControl("hdnItemCancel"), HtmlInputHidden).Value
                         dr.Item("NP_CHARDESC") = CType(.Items(Count).FindControl("hidPainCharDesc"), HtmlInputHidden).Value
                         dr.Item("IPN_CNT") = CType(.Items(Count).FindControl("hdnipncntlist"), HtmlInputHidden).Value
-                        RowSlno = dr.Item("slno")
                         dtResult.Rows.Add(dr)
 
                     Next
@@ -823,7 +814,6 @@ Partial Public Class CareDesk_PainAssessment
                         dr.Item("NP_RADIATION") = CType(.Items(Count).FindControl("hdnRadiation"), HtmlInputHidden).Value
                         dr.Item("ItemCancel") = CType(.Items(Count).FindControl("hdnItemCancel"), HtmlInputHidden).Value
                         dr.Item("IPN_CNT") = CType(.Items(Count).FindControl("hdnipncntlist"), HtmlInputHidden).Value
-                        RowSlno = dr.Item("slno")
                         dtResult.Rows.Add(dr)
 
                     Next
@@ -1065,9 +1055,6 @@ Partial Public Class CareDesk_PainAssessment
     End Sub
 
     Protected Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
-        Dim objGenFun As New GenFunction
-        Dim strReturn As String = ""
-
         ' Only a "pain present" answer ("0") is saved. Options "1" and "2" stop here with a
         ' warning and nothing is written.
         If rbtnlPresenceofPain.SelectedValue = "2" Or rbtnlPresenceofPain.SelectedValue = "1" Then
@@ -1084,7 +1071,6 @@ Partial Public Class CareDesk_PainAssessment
             ' Saves through the DTO that FillCareDeskDTO filled: the inpatient one unless the
             ' request takes the ER path there.
             If Not (IsNothing(Request("IpNo")) = True And Request("IpNo") = "" And Request("EntryFrom") <> "NS") Then
-                Dim infVisitNo As String = Request("IpNo")
                 If Request("Pt_No").Length > 0 Then
                     Dim result As Boolean = False
                     Dim strEdit As String = ""

@@ -4,8 +4,4 @@ Namespace Cylaza.Sysatro.CAS.Core
             Return GetTable("SELECT * FROM IP_ADMISSION WHERE IP_NO = @IpNo", "@IpNo", ipNo)
         End Function
     End Class
-
-    ''' <summary>Inpatient data; the pain assessment page only creates it.</summary>
-    Public Class InPatientBLL
-    End Class
 End Namespace
